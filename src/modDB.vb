@@ -30,7 +30,6 @@ Module modDB
         Next
         groceryDB.Open()
         cmd.ExecuteNonQuery()
-        cmd = Nothing
         groceryDB.Close()
     End Sub
 
