@@ -18,7 +18,7 @@ Partial Class frmMain
     Friend WithEvents lstShop As System.Windows.Forms.ListBox
     Friend WithEvents txtNotes As System.Windows.Forms.TextBox
     Friend WithEvents mnuItem As System.Windows.Forms.ContextMenu
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuGotItem As System.Windows.Forms.MenuItem
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents lstPurchased As System.Windows.Forms.ListBox
     Friend WithEvents btnDeleteEntireList As System.Windows.Forms.Button
@@ -41,7 +41,7 @@ Partial Class frmMain
         Me.Label1 = New System.Windows.Forms.Label
         Me.lstShop = New System.Windows.Forms.ListBox
         Me.mnuItem = New System.Windows.Forms.ContextMenu
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuGotItem = New System.Windows.Forms.MenuItem
         Me.tpComplete = New System.Windows.Forms.TabPage
         Me.btnDeleteEntireList = New System.Windows.Forms.Button
         Me.lstPurchased = New System.Windows.Forms.ListBox
@@ -115,11 +115,11 @@ Partial Class frmMain
         '
         'mnuItem
         '
-        Me.mnuItem.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1})
+        Me.mnuItem.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuGotItem})
         '
-        'MenuItem1
+        'mnuGotItem
         '
-        Me.MenuItem1.Text = "Got Item"
+        Me.mnuGotItem.Text = "Got Item"
         '
         'tpComplete
         '

@@ -126,7 +126,7 @@ Public Class frmMain
         LoadShoppingList()
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub mnuGotItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGotItem.Click
         Dim SQL As String
         Dim cmd As SqlCeCommand
 

@@ -206,7 +206,7 @@ Public Class JobTests
         Store(1, "Weekly", "Milk", "Eggs")
         Dim main As frmMain = Start(AddressOf OpenFirst)
         main.lstShop.SelectedIndex = 1
-        main.MenuItem1.PerformClick()
+        main.mnuGotItem.PerformClick()
         Assert.Equal("Milk", Names(main.lstShop))
         Assert.Equal("Eggs", Names(main.lstPurchased))
         Assert.Equal("Milk0;Eggs1;", Rows("select item || purchased as r from groceries"))
