@@ -20,14 +20,20 @@ Module modDB
         End If
     End Sub
 
-    ' Runs one statement on groceryDB; values stand in for @p0, @p1, ... in their order.
-    Private Sub RunSQL(ByVal SQL As String, ByVal ParamArray values() As Object)
+    ' A command on groceryDB; values stand in for @p0, @p1, ... in their order.
+    Friend Function NewCommand(ByVal SQL As String, ByVal ParamArray values() As Object) As SqlCeCommand
         Dim cmd As New SqlCeCommand
         cmd.CommandText = SQL
         cmd.Connection = groceryDB
         For i As Integer = 0 To values.Length - 1
             cmd.Parameters.AddWithValue("@p" & i, values(i))
         Next
+        Return cmd
+    End Function
+
+    ' Runs one statement on groceryDB.
+    Private Sub RunSQL(ByVal SQL As String, ByVal ParamArray values() As Object)
+        Dim cmd As SqlCeCommand = NewCommand(SQL, values)
         groceryDB.Open()
         cmd.ExecuteNonQuery()
         groceryDB.Close()

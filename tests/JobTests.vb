@@ -74,12 +74,7 @@ Public Class JobTests
 
     ' Runs SQL on the program's database; each row read is its column r and a ";".
     Private Shared Function Rows(ByVal SQL As String, ByVal ParamArray values() As Object) As String
-        Dim cmd As New SqlCeCommand
-        cmd.CommandText = SQL
-        cmd.Connection = groceryDB
-        For i As Integer = 0 To values.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, values(i))
-        Next
+        Dim cmd As SqlCeCommand = NewCommand(SQL, values)
         groceryDB.Open()
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
         Dim result As String = ""
