@@ -36,7 +36,6 @@ End Class
 
 Public Class SqlCeCommand
     Private ReadOnly Inner As New SqliteCommand
-    Private conn As SqlCeConnection
 
     Public Property CommandText() As String
         Get
@@ -56,12 +55,8 @@ Public Class SqlCeCommand
         End Set
     End Property
 
-    Public Property Connection() As SqlCeConnection
-        Get
-            Return conn
-        End Get
+    Public WriteOnly Property Connection() As SqlCeConnection
         Set(ByVal value As SqlCeConnection)
-            conn = value
             Inner.Connection = value.Inner
         End Set
     End Property
